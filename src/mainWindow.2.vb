@@ -1,0 +1,6 @@
+Imports Gigasoft.ProEssentials.Enums
+
+Partial Public Class mainWindow
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,4 @@
+Partial Public Class mainWindow
+  Inherits System.Windows.Forms.Form
+
+End Class
