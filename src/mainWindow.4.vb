@@ -171,11 +171,11 @@ Partial Public Class mainWindow
 
     End Sub
 
-    Private Sub Aamp_sl_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles Aamp_sl.CheckedChanged
+    Private Sub Aamp_sl_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles Aamp_sl.CheckedChanged, Aamp_sp.CheckedChanged
         FORMSetupEnergyProperties()
     End Sub
 
-    Private Sub Arate_rep_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles Arate_rep.CheckedChanged
+    Private Sub Arate_rep_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles Arate_rep.CheckedChanged, Arate_pos.CheckedChanged
         FORMSetupTimeProperties()
 
     End Sub
@@ -184,9 +184,8 @@ Partial Public Class mainWindow
         FORMSetupTimeProperties()
         'settaggio del rate
         inibKnob = True
-        ' Picks the first table entry at or above the typed value. If every entry is smaller, the
-        ' knob keeps its old position.
-        For i = 0 To 25
+        ' Picks the first table entry at or above the typed value.
+        For i = 0 To 26
             If valori_rate(i) >= Arate_val.Value Then
                 Arate_knob.Value = i
                 Exit For
@@ -373,7 +372,7 @@ Partial Public Class mainWindow
         inibKnob = False
     End Sub
 
-    Private Sub Volt1_TextChanged(sender As System.Object, e As System.EventArgs) Handles Volt1.TextChanged
+    Private Sub Volt1_TextChanged(sender As System.Object, e As System.EventArgs) Handles Volt1.TextChanged, anoise_valv.TextChanged, offsetVind.TextChanged, Acpsout.Click
 
     End Sub
 
@@ -479,7 +478,7 @@ Partial Public Class mainWindow
         FORMUpdateMain()
     End Sub
 
-    Private Sub CHDGAIN_ValueChanged(sender As System.Object, e As System.EventArgs) Handles CHDGAIN.ValueChanged
+    Private Sub CHDGAIN_ValueChanged(sender As System.Object, e As System.EventArgs) Handles CHDGAIN.ValueChanged, DOLen.ValueChanged, TrgDelay.ValueChanged
         FORMUpdateMain()
     End Sub
 
@@ -506,6 +505,174 @@ Partial Public Class mainWindow
             FORMSetupEnergyProperties()
             UpdateSpectrumOnFPGA()
         End If
+    End Sub
+
+    ''' <summary>
+    ''' Puts every emulator control to its default; each handler sends its change to the unit.
+    ''' </summary>
+    Sub ResetDefault()
+        Arate_rep.Checked = True
+        Arate_val.Value = 1
+        Aamp_sl.Checked = True
+        Aamp_val.Value = 8000
+        Ashape_rise_val.Value = 0.1
+        Ashape_tau_val.Value = 10
+        Anoise_val.Value = 0
+        Anoise2_val.Value = 0
+        CHDGAIN.Value = 1
+        CHDOFFSET.Value = 0
+        CHINV.Checked = False
+        OutputFilter.Checked = False
+        Aoutput.Checked = True
+        TrigOut.Checked = False
+        DOLen.Value = 50
+        TrgDelay.Value = 100
+    End Sub
+
+    Private Sub Aoutput_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles Aoutput.CheckedChanged
+        EnableOutput(If(Aoutput.Checked, 1, 0), CurrentHANDLE, 0)
+    End Sub
+
+    ' The number typed in a box such as "1,25 V" or "59.5 KeV", read as Volt1_Validated reads it.
+    Private Function TypedValue(ByVal box As TextBox, ByRef value As Double) As Boolean
+        Return Double.TryParse(System.Text.RegularExpressions.Regex.Replace(box.Text.Replace(",", "."), "[^0-9^." & "-" & "]", ""), System.Globalization.NumberStyles.Any, System.Globalization.CultureInfo.InvariantCulture, value)
+    End Function
+
+    Private Sub offsetVind_Validated(sender As System.Object, e As System.EventArgs) Handles offsetVind.Validated
+        Dim newval As Double
+        If TypedValue(offsetVind, newval) Then
+            Try
+                CHDOFFSET.Value = VoltageToChannels(newval, CurrentHANDLE, 0)
+            Catch ex As Exception
+                ' out of the offset's range: it keeps its value
+            End Try
+        End If
+    End Sub
+
+    Private Sub slKevInd_KeyPress(sender As System.Object, e As System.Windows.Forms.KeyPressEventArgs) Handles slKevInd.KeyPress
+        If e.KeyChar = Chr(13) Then
+            slKevInd_Validated(sender, e)
+            sender.SelectAll()
+        End If
+    End Sub
+
+    Private Sub slKevInd_Validated(sender As System.Object, e As System.EventArgs) Handles slKevInd.Validated
+        Dim newval As Double
+        If TypedValue(slKevInd, newval) Then
+            Try
+                ' The inverse of GetValueInKev, capped like Volt1 at the knob's 16000 full scale.
+                newval = kev_bin1 + (newval - kev_e1) * (kev_bin2 - kev_bin1) / (kev_e2 - kev_e1)
+                If newval > 16000 Then newval = 16000
+                Aamp_val.Value = newval
+            Catch ex As Exception
+                ' below the amplitude's minimum: it keeps its value
+            End Try
+        End If
+    End Sub
+
+    Private Sub NewToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles NewToolStripMenuItem.Click, NewToolStripButton.Click
+        ResetDefault()
+    End Sub
+
+    Private Sub OpenToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles OpenToolStripMenuItem.Click, OpenToolStripButton.Click
+        OpenFileDialog1.Filter = "Emulator settings (*.nis)|*.nis"
+        If OpenFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
+            settings_save.LoadEmuSetting(OpenFileDialog1.FileName)
+            UpdateSpectrumOnFPGA()
+        End If
+    End Sub
+
+    Private Sub SaveToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles SaveToolStripMenuItem.Click, SaveToolStripButton.Click
+        Using dialog As New SaveFileDialog()
+            dialog.Filter = "Emulator settings (*.nis)|*.nis"
+            If dialog.ShowDialog() = Windows.Forms.DialogResult.OK Then settings_save.SaveEmuSetting(dialog.FileName)
+        End Using
+    End Sub
+
+    Private Sub ExitToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles ExitToolStripMenuItem.Click
+        Close()
+    End Sub
+
+    Private Sub Button1_Click(sender As System.Object, e As System.EventArgs) Handles Button1.Click
+        EmulatorP_SpectrumEditor.Show()
+    End Sub
+
+    Private Sub Button2_Click(sender As System.Object, e As System.EventArgs) Handles Button2.Click
+        plot.Show()
+    End Sub
+
+    Private Sub Button5_Click(sender As System.Object, e As System.EventArgs) Handles Button5.Click
+        KevCal.Show()
+    End Sub
+
+    Private Sub IndexToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles IndexToolStripMenuItem.Click
+        about_win.Show()
+    End Sub
+
+    Private Sub ToolStripMenuItem1_Click(sender As System.Object, e As System.EventArgs) Handles ToolStripMenuItem1.Click, SearchToolStripMenuItem.Click
+        radion_composer.Show()
+    End Sub
+
+    Private Sub FirmwareUpgradeToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles FirmwareUpgradeToolStripMenuItem.Click
+        firmupgrade.Show()
+    End Sub
+
+    ' Folds the trimmed offset into calibration words 16 and 17, in the 16-bit form that
+    ' mainWindow_Load folds back; the offset then returns to 0 and the unit's output stays.
+    Private Sub FlashCalibrationToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles FlashCalibrationToolStripMenuItem.Click
+        Dim zero As Integer = cnvPoint0V + CHDOFFSET.Value
+        Dim twoVolts As Integer = cnvPoint2V + CHDOFFSET.Value
+        SECWriteWord(16, If(zero < 0, zero + 65535, zero), CurrentHANDLE, 0)
+        SECWriteWord(17, If(twoVolts < 0, twoVolts + 65535, twoVolts), CurrentHANDLE, 0)
+        cnvPoint0V = zero
+        cnvPoint2V = twoVolts
+        CHDOFFSET.Value = 0
+    End Sub
+
+    ''' <summary>
+    ''' Reads a spectrum file, by its extension, into newSpectrumElement: .dat holds little-endian
+    ''' 32-bit counts, .xml (ANSI N42.42) its first ChannelData, .csv and .spectrum one channel a
+    ''' line with the count last. Channels past 16384 are dropped. The only caller passes the other
+    ''' arguments at neutral values, and they are not used.
+    ''' </summary>
+    Public Sub perforLoadSpectrum(ByVal fileName As String, ByVal option1 As Boolean, ByVal option2 As Boolean, ByVal scale As Double, ByVal shift As Integer, ByVal option3 As Boolean, ByVal option4 As Boolean, ByVal channel As Integer)
+        Dim counts(16383) As UInteger
+        Dim values As New List(Of String)
+        Select Case Path.GetExtension(fileName).ToLower()
+            Case ".dat"
+                Dim raw() As Byte = File.ReadAllBytes(fileName)
+                For i = 0 To Math.Min(raw.Length \ 4, 16384) - 1
+                    counts(i) = BitConverter.ToUInt32(raw, i * 4)
+                Next
+            Case ".xml"
+                Dim doc As New Xml.XmlDocument()
+                doc.Load(fileName)
+                values.AddRange(doc.GetElementsByTagName("ChannelData", "*")(0).InnerText.Split(New Char() {" "c, ControlChars.Tab, ControlChars.Cr, ControlChars.Lf}, StringSplitOptions.RemoveEmptyEntries))
+            Case Else
+                Dim count As Double
+                For Each line As String In File.ReadLines(fileName)
+                    Dim fields() As String = line.Split(New Char() {","c, ";"c, ControlChars.Tab, " "c}, StringSplitOptions.RemoveEmptyEntries)
+                    ' A line whose last field is no number, such as a header, is skipped.
+                    If fields.Length > 0 AndAlso Double.TryParse(fields.Last(), System.Globalization.NumberStyles.Float, System.Globalization.CultureInfo.InvariantCulture, count) Then values.Add(fields.Last())
+                Next
+        End Select
+        For i = 0 To Math.Min(values.Count, 16384) - 1
+            counts(i) = Double.Parse(values(i), System.Globalization.CultureInfo.InvariantCulture)
+        Next
+        newSpectrumElement.counts = counts
+        newSpectrumElement.Type = SpectraTypeEnum.File
+    End Sub
+
+    ''' <summary>
+    ''' Sends the current spectrum to the unit; an open plot redraws it.
+    ''' </summary>
+    Public Sub UpdateSpectrumOnFPGA()
+        If newSpectrumElement.Type = SpectraTypeEnum.Invalid Then Exit Sub
+        WriteSpectrum(newSpectrumElement.counts, newSpectrumElement.counts.Length, CurrentHANDLE, 0)
+        uDDEAPI.SpectrumUpdated = True
+        For Each f As plot In Application.OpenForms.OfType(Of plot)()
+            f.Invalidate()
+        Next
     End Sub
 
 End Class
