@@ -19,6 +19,7 @@ Public Module Ui
     Public Sub Run(ByVal devices As String, ByVal body As Action)
         Dim failure As Exception = Nothing
         Messages.Clear()
+        uDDEAPI.CalculateKevInterpolate(0, 0, 16383, 16383)
         Answer = "&Yes"
         LogFile = Path.GetTempFileName()
         Environment.SetEnvironmentVariable("UDDE_LOG", LogFile)
@@ -64,7 +65,6 @@ Public Module Ui
             Else
                 Dim ok As Button = buttons.Find(Function(b) b.Text = "Open" OrElse b.Text = "Save")
                 If ok Is Nothing Then Continue For
-                f.Tag = "answered"
                 All(f).OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = FileName
                 ok.PerformClick()
             End If
