@@ -100,6 +100,10 @@ Partial Public Class mainWindow
 
 
         offsetVind.Text = Math.Round(ChannelsToVoltage(CHDOFFSET.Value, CurrentHANDLE, 0), 4) & " V"
+        ' The other volts shown were worked out with the defaults: they follow the words read too.
+        Volt1.Text = Math.Round(ChannelsToVoltage(CInt(CDbl(Aamp_val.Value) * 2), CurrentHANDLE, 0), 4) & " V"
+        anoise_valv.Text = Math.Round(ChannelsToVoltage(CInt(Anoise_val.Value), CurrentHANDLE, 0), 4) & " V"
+        anoise2_valv.Text = Math.Round(ChannelsToVoltage(CInt(Anoise2_val.Value), CurrentHANDLE, 0), 4) & " V"
 
 
     End Sub

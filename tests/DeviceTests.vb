@@ -103,6 +103,9 @@ Public Class DeviceTests
         Dim home As String = Directory.CreateDirectory(Path.GetTempFileName() & ".d").FullName
         Ui.RunChild(home, "DT4800:L1200")
         Assert.Equal("NI_DeleteDevice 0", File.ReadAllLines(Ui.LogFile).Last())
-        Assert.Contains("Arate_val=1", File.ReadAllLines(Path.Combine(home, "RENVOLOR", "DDE", "lastuemu.nis")))
+        Dim saved As String() = File.ReadAllLines(Path.Combine(home, "RENVOLOR", "DDE", "lastuemu.nis"))
+        Assert.Contains("Arate_val=1", saved)
+        ' Mono validates every box on close: the volts box gives back the amplitude, within its rounding
+        Assert.InRange(Double.Parse(saved.Single(Function(l) l.StartsWith("Aamp_val=")).Substring(9), Globalization.CultureInfo.InvariantCulture), 7999.5, 8000.5)
     End Sub
 End Class
