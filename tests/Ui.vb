@@ -10,8 +10,6 @@ Imports System.Threading
 ''' </summary>
 Public Module Ui
     Public Messages As New List(Of String)
-    ''' <summary>The button pressed in a message box that offers it; otherwise its first.</summary>
-    Public Answer As String
     ''' <summary>The name typed into the next file dialog.</summary>
     Public FileName As String
     Public LogFile As String
@@ -20,7 +18,6 @@ Public Module Ui
         Dim failure As Exception = Nothing
         Messages.Clear()
         uDDEAPI.CalculateKevInterpolate(0, 0, 16383, 16383)
-        Answer = "&Yes"
         LogFile = Path.GetTempFileName()
         Environment.SetEnvironmentVariable("UDDE_LOG", LogFile)
         Environment.SetEnvironmentVariable("UDDE_DEVICES", devices)
@@ -60,8 +57,8 @@ Public Module Ui
                 Messages.Add(text.GetValue(f))
                 If print IsNot Nothing Then print.WriteLine(text.GetValue(f))
                 f.Tag = "answered"
-                If Not buttons.Exists(Function(b) b.Text = Answer) Then buttons(0).PerformClick()
-                buttons.Find(Function(b) b.Text = Answer)?.PerformClick()
+                ' its first button: OK, or Yes to a question
+                buttons(0).PerformClick()
             Else
                 Dim ok As Button = buttons.Find(Function(b) b.Text = "Open" OrElse b.Text = "Save")
                 If ok Is Nothing Then Continue For
