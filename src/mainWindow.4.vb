@@ -641,7 +641,7 @@ Partial Public Class mainWindow
     ''' </summary>
     Public Sub perforLoadSpectrum(ByVal fileName As String, ByVal option1 As Boolean, ByVal option2 As Boolean, ByVal scale As Double, ByVal shift As Integer, ByVal option3 As Boolean, ByVal option4 As Boolean, ByVal channel As Integer)
         Dim counts(16383) As UInteger
-        Dim values As New List(Of String)
+        Dim values As New List(Of Double)
         Select Case Path.GetExtension(fileName).ToLower()
             Case ".dat"
                 Dim raw() As Byte = File.ReadAllBytes(fileName)
@@ -651,17 +651,17 @@ Partial Public Class mainWindow
             Case ".xml"
                 Dim doc As New Xml.XmlDocument()
                 doc.Load(fileName)
-                values.AddRange(doc.GetElementsByTagName("ChannelData", "*")(0).InnerText.Split(New Char() {" "c, ControlChars.Tab, ControlChars.Cr, ControlChars.Lf}, StringSplitOptions.RemoveEmptyEntries))
+                values.AddRange(doc.GetElementsByTagName("ChannelData", "*")(0).InnerText.Split(New Char() {" "c, ControlChars.Tab, ControlChars.Cr, ControlChars.Lf}, StringSplitOptions.RemoveEmptyEntries).Select(Function(v) Double.Parse(v, System.Globalization.CultureInfo.InvariantCulture)))
             Case Else
                 Dim count As Double
                 For Each line As String In File.ReadLines(fileName)
                     Dim fields() As String = line.Split(New Char() {","c, ";"c, ControlChars.Tab, " "c}, StringSplitOptions.RemoveEmptyEntries)
                     ' A line whose last field is no number, such as a header, is skipped.
-                    If fields.Length > 0 AndAlso Double.TryParse(fields.Last(), System.Globalization.NumberStyles.Float, System.Globalization.CultureInfo.InvariantCulture, count) Then values.Add(fields.Last())
+                    If fields.Length > 0 AndAlso Double.TryParse(fields.Last(), System.Globalization.NumberStyles.Float, System.Globalization.CultureInfo.InvariantCulture, count) Then values.Add(count)
                 Next
         End Select
         For i = 0 To Math.Min(values.Count, 16384) - 1
-            counts(i) = Double.Parse(values(i), System.Globalization.CultureInfo.InvariantCulture)
+            counts(i) = values(i)
         Next
         newSpectrumElement.counts = counts
         newSpectrumElement.Type = SpectraTypeEnum.File
