@@ -21,9 +21,11 @@ Partial Public Class mainWindow
         uDDEAPI.NI_DeleteDevice(uDDEAPI.CurrentHANDLE)
         Timer1.Stop()
         ' End stops the process at once, so no code runs after this handler, including the
-        ' FormClosed handler. The settings are saved before the device is deleted.
+        ' FormClosed handler. The settings are saved before the device is deleted. A close by
+        ' Application.Restart (after a firmware upgrade) skips End: Restart ends this process and
+        ' starts the program again, which End would stop, or under Mono hang.
         plot.Close()
-        End
+        If e.CloseReason <> CloseReason.ApplicationExitCall Then End
     End Sub
 
     Private Sub mainWindow_Load(sender As Object, e As System.EventArgs) Handles MyBase.Load
