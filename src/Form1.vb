@@ -100,6 +100,7 @@ Public Class Form1
                 nD = nD + 1
             End If
         Next
+        Marshal.FreeHGlobal(buffer)
 
         Try
             ' This throws when no DT4800 was listed. The selection then stays at -1, and
@@ -116,7 +117,7 @@ Public Class Form1
         wClient.Proxy = Nothing
         Dim address As New Uri("http://updates.example/download/dt58xxx.sver")
         wClient.DownloadStringAsync(address)
-        Timer1.Enabled = False
+        Timer1.Enabled = True
     End Sub
 
     'Check the update page result
@@ -134,6 +135,7 @@ Public Class Form1
         ' An empty page means the download has not finished. "error" is ignored, so the label is
         ' left as it was.
         If page <> "" And page <> "error" Then
+            update_l.Visible = True
             ' This is a text inequality, not a version ordering, so any differing text counts as
             ' outdated.
             If page <> Application.ProductVersion.ToString() Then

@@ -43,12 +43,12 @@ Public Class RADION_DecaySelector
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         For Each elemento As DataGridViewRow In DGW1.SelectedRows
-            ' New rows get resolution 0. The eres value reaches rows only when it changes. FI, FO
-            ' and Eq are filled at import.
-            DGW3.Rows.Add(nome.Text & " (G)", elemento.Cells("Energy").Value, elemento.Cells("IntensityC").Value, Activity.Value, 0)
+            ' New rows get the resolution set in eres, which also reaches every row when it
+            ' changes. FI, FO and Eq are filled at import.
+            DGW3.Rows.Add(nome.Text & " (G)", elemento.Cells("Energy").Value, elemento.Cells("IntensityC").Value, Activity.Value, eres.Value)
         Next
         For Each elemento As DataGridViewRow In DGW2.SelectedRows
-            DGW3.Rows.Add(nome.Text & " (X)", elemento.Cells("Energy").Value, elemento.Cells("IntensityC").Value, Activity.Value, 0)
+            DGW3.Rows.Add(nome.Text & " (X)", elemento.Cells("Energy").Value, elemento.Cells("IntensityC").Value, Activity.Value, eres.Value)
         Next
     End Sub
 
@@ -97,6 +97,7 @@ Public Class RADION_DecaySelector
                 If AutoLimit() = False Then
                     Exit Sub
                 End If
+                CalculateKevInterpolate(0, emineq.Value, 16383.0, emaxeq.Value)
             Else
                 Exit Sub
             End If

@@ -52,10 +52,12 @@ Public Class firmupgrade
                     If BLmode = False Then
                         Call Reboot(1, CurrentHANDLE)
                     End If
+                    Dim started As DateTime = DateTime.Now
                     Do
                         Call NI_DHA_ReadReg(STATUSb, &HFFFE0006&, CurrentHANDLE, 0)
                         REBOOTCOMPLETED = If(STATUSb >> 24 = &H5A&, 1, 0)
-                    Loop Until REBOOTCOMPLETED = 1
+                    Loop Until REBOOTCOMPLETED = 1 Or (DateTime.Now - started).TotalSeconds > 10
+                    If REBOOTCOMPLETED = 0 Then MsgBox("NOT in bootloader mode!") : Exit Sub
                     Timer1.Enabled = False
                     Threading.Thread.Sleep(1000)
                     Call PROGRAMBITSTREAM(TextBox1.Text, 0, "bb")
@@ -66,10 +68,12 @@ Public Class firmupgrade
                     If BLmode = False Then
                         Call Reboot(1, CurrentHANDLE)
                     End If
+                    Dim started As DateTime = DateTime.Now
                     Do
                         Call NI_DHA_ReadReg(STATUSb, &HFFFE0006&, CurrentHANDLE, 0)
                         REBOOTCOMPLETED = If(STATUSb >> 24 = &H5A&, 1, 0)
-                    Loop Until REBOOTCOMPLETED = 1
+                    Loop Until REBOOTCOMPLETED = 1 Or (DateTime.Now - started).TotalSeconds > 10
+                    If REBOOTCOMPLETED = 0 Then MsgBox("NOT in bootloader mode!") : Exit Sub
                     Timer1.Enabled = False
                     Threading.Thread.Sleep(1000)
                     Call PROGRAMBITSTREAM(TextBox1.Text, &H10000, "bb")
@@ -79,10 +83,12 @@ Public Class firmupgrade
                 If BLmode = False Then
                     Call Reboot(1, CurrentHANDLE)
                 End If
+                Dim started As DateTime = DateTime.Now
                 Do
                     Call NI_DHA_ReadReg(STATUSb, &HFFFE0006&, CurrentHANDLE, 0)
                     REBOOTCOMPLETED = If(STATUSb >> 24 = &H5A&, 1, 0)
-                Loop Until REBOOTCOMPLETED = 1
+                Loop Until REBOOTCOMPLETED = 1 Or (DateTime.Now - started).TotalSeconds > 10
+                If REBOOTCOMPLETED = 0 Then MsgBox("NOT in bootloader mode!") : Exit Sub
                 Threading.Thread.Sleep(1000)
                 Call PROGRAMBITSTREAM(TextBox1.Text, &H400000, "13")
             End If
@@ -207,16 +213,18 @@ Public Class firmupgrade
 
     Private Function LOADBITSTREAMFROMFILE(ByVal FILENAME As String, ByVal offset As Integer, ByVal devid As String)
         Dim i As Double
+        Dim fs As FileStream = Nothing
         Try
 
             Dim theAES As New System.Security.Cryptography.RijndaelManaged
             theAES.IV = New Byte() {&H2, &H17, &H23, &H53, &H7, &H23, &H1C, &H22, &H5E, &H19, &H2D, &H2, &H49, &H1A, &H1B, &H4E}
 
-            ' CHIAVE DI FLASHING 12 BYTE
-            Dim passw(14) As Byte
+            ' CHIAVE DI FLASHING 16 BYTE
+            Dim passw(15) As Byte
             System.Text.Encoding.UTF8.GetBytes("abcdertyhgfd" & devid).CopyTo(passw, 0)
 
-            Dim etp As New System.Security.Cryptography.CryptoStream(System.IO.File.Open(FILENAME, FileMode.Open), theAES.CreateDecryptor(passw, theAES.IV), CryptoStreamMode.Read)
+            fs = System.IO.File.Open(FILENAME, FileMode.Open)
+            Dim etp As New System.Security.Cryptography.CryptoStream(fs, theAES.CreateDecryptor(passw, theAES.IV), CryptoStreamMode.Read)
 
             Dim etpmp As New System.IO.MemoryStream()
             etp.CopyTo(etpmp)
@@ -237,6 +245,7 @@ Public Class firmupgrade
             etp.Close()
             Return 1
         Catch ex As Exception
+            If fs IsNot Nothing Then fs.Close()
             MsgBox("Invalid signature", MsgBoxStyle.Critical)
             Return -1
         End Try
@@ -272,14 +281,14 @@ Public Class firmupgrade
         ' -------------------------------------------------------------------
         Dim BITSTREAM_length_MAX_BLOCKS As Double = Math.Ceiling((BITSTREAM_length * 4) / &H10000)
         ProgressBar1.Maximum = 100
-        For i = 0 To BITSTREAM_length_MAX_BLOCKS
+        For i = 0 To BITSTREAM_length_MAX_BLOCKS - 1
             indicator.Text = "Erasing flash: " & i & "/" & (BITSTREAM_length_MAX_BLOCKS - 1)
             Application.DoEvents()
             Call NI_DHA_WriteReg(FLASHADDRESS + (i * 256 * 256), &HFFFE0001&, CurrentHANDLE, 0) ' SET FLASH ADDRESS
             Call NI_DHA_WriteReg(1, FLASHCONTROLLERBA, CurrentHANDLE, 0) 'send erase signal
             Call NI_DHA_WriteReg(3, FLASHCONTROLLERBA, CurrentHANDLE, 0)
             'call worker to check if flash is free
-            If WaitFree(FLASHCONTROLLERBA) = -1 Then GoTo timeout
+            If WaitFree(FLASHCONTROLLERBA) = -1 Then error_check = 1 : GoTo timeout
         Next
 
 
@@ -290,7 +299,7 @@ Public Class firmupgrade
             indicator.Text = "Programming page: " & i & "/" & (BITSTREAM_length_MAX_BLOCKS - 1)
             Application.DoEvents()
             Call NI_DHA_WriteReg(FLASHADDRESS + (i * 256 * 256), &HFFFE0001&, CurrentHANDLE, 0) ' SET FLASH ADDRESS
-            If WaitFree(FLASHCONTROLLERBA) = -1 Then Exit For    'WAIT UNTIL FLASH READY
+            If WaitFree(FLASHCONTROLLERBA) = -1 Then error_check = 1 : Exit For    'WAIT UNTIL FLASH READY
 
             st_address = i * 256 * 64
             For j = 0 To &HFF
@@ -313,7 +322,7 @@ Public Class firmupgrade
                 call NI_DHA_WriteReg(1, FLASHCONTROLLERBA, CurrentHANDLE, 0) 'send commit operation
                 call NI_DHA_WriteReg(4, FLASHCONTROLLERBA, CurrentHANDLE, 0)
                 Call Threading.Thread.Sleep(5)
-                If WaitFree(FLASHCONTROLLERBA) = -1 Then GoTo timeout 'WAIT UNTIL FLASH READY
+                If WaitFree(FLASHCONTROLLERBA) = -1 Then error_check = 1 : GoTo timeout 'WAIT UNTIL FLASH READY
             Next
         Next
 

@@ -80,9 +80,9 @@ Partial Public Class mainWindow
 
         'sistemazione dei valori letti
         For n = 0 To 2
-            ' Calibration words above 32767 are folded to negative values, so 65530 becomes -5
+            ' Calibration words above 32767 are folded to negative values, so 65530 becomes -6
             ' while 100 stays 100.
-            If rdd(n) > (2 ^ 15) - 1 Then rdd(n) = rdd(n) - 65535
+            If rdd(n) > (2 ^ 15) - 1 Then rdd(n) = rdd(n) - 65536
         Next n
 
         ' These overwrite the defaults set above. Only words 16 and 17 are used; the third word
@@ -628,8 +628,8 @@ Partial Public Class mainWindow
     Private Sub FlashCalibrationToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles FlashCalibrationToolStripMenuItem.Click
         Dim zero As Integer = cnvPoint0V + CHDOFFSET.Value
         Dim twoVolts As Integer = cnvPoint2V + CHDOFFSET.Value
-        SECWriteWord(16, If(zero < 0, zero + 65535, zero), CurrentHANDLE, 0)
-        SECWriteWord(17, If(twoVolts < 0, twoVolts + 65535, twoVolts), CurrentHANDLE, 0)
+        SECWriteWord(16, If(zero < 0, zero + 65536, zero), CurrentHANDLE, 0)
+        SECWriteWord(17, If(twoVolts < 0, twoVolts + 65536, twoVolts), CurrentHANDLE, 0)
         cnvPoint0V = zero
         cnvPoint2V = twoVolts
         CHDOFFSET.Value = 0

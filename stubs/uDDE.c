@@ -2,7 +2,8 @@
  * It is not the maker's driver: it keeps each unit's state in memory and answers the calls the
  * program makes. Units come from UDDE_DEVICES ("MODEL:SERIAL[:MODE]", comma-separated, MODE 0
  * normal, 1 bootloader; unset: one DT4800 in normal mode; empty: none). With UDDE_LOG set, each
- * call appends a line, its name and arguments, to that file. */
+ * call appends a line, its name and arguments, to that file. UDDE_STUCK names a part that stops
+ * answering: "reboot" (a unit stays in its mode) or "flash" (the flash controller stays busy). */
 #include <math.h>
 #include <stdarg.h>
 #include <stdint.h>
@@ -55,6 +56,11 @@ static void logcall(const char *fmt, ...) {
     fclose(f);
 }
 
+static int stuck(const char *part) {
+    const char *env = getenv("UDDE_STUCK");
+    return env && !strcmp(env, part);
+}
+
 static double now(void) {
     struct timespec t;
     clock_gettime(CLOCK_MONOTONIC, &t);
@@ -83,7 +89,7 @@ static void plugged(void) {
             snprintf(u->serial, sizeof u->serial, "%s", serial);
             snprintf(u->model, sizeof u->model, "%s", model);
             u->mode = mode ? (uint32_t)atoi(mode) : 0;
-            u->cal[16] = 65526; /* factory zero point: -9 */
+            u->cal[16] = 65527; /* factory zero point: -9 */
             u->cal[17] = 24310; /* factory two-volt point */
             u->cal[18] = 1200;
             u->output = 1;
@@ -188,7 +194,7 @@ int HardwareInfo(uint32_t *hwrev, uint32_t *fwrev, uint32_t *options, int handle
 int Reboot(int mode, int handle) {
     logcall("Reboot %d %d", mode, handle);
     UNIT(handle);
-    u->mode = mode ? 1 : 0;
+    if (!stuck("reboot")) u->mode = mode ? 1 : 0;
     u->unlocked = u->armed = 0;
     return 0;
 }
@@ -203,7 +209,7 @@ int NI_DHA_ReadReg(uint32_t *value, uint32_t address, int handle, int channel) {
     else if (address == FLASHBA)
         *value = u->unlocked ? 1 : 0;
     else if (address == 0)
-        *value = 0; /* busy bits: each flash operation ends within its call */
+        *value = stuck("flash") ? 0x100 : 0; /* busy bits: a flash operation ends within its call */
     else
         *value = u->regs[address & 63];
     return 0;

@@ -10,6 +10,11 @@ Public Class CalibrationTests
                 w.Button5.PerformClick()
                 Dim calibration = mireRo.My.MyProject.Forms.KevCal
                 Assert.True(calibration.Visible)
+                ' Enter in a volts box keeps the volts it shows
+                calibration.lsb1.Value = 5000
+                Dim shown As String = calibration.volt1.Text
+                Ui.Type(calibration.volt1, shown)
+                Assert.Equal(shown, calibration.volt1.Text)
                 calibration.lsb1.Value = 1000
                 calibration.energy1.Value = 100
                 calibration.lsb2.Value = 9000
@@ -43,7 +48,7 @@ Public Class CalibrationTests
                 Dim w = Ui.Connect()
                 w.CHDOFFSET.Value = -20
                 w.FlashCalibrationToolStripMenuItem.PerformClick()
-                Assert.Contains("SECWriteWord 16 65506 0 0", Ui.Log())
+                Assert.Contains("SECWriteWord 16 65507 0 0", Ui.Log())
                 Reconnect(w)
                 Assert.Equal(-29, uDDEAPI.cnvPoint0V)
                 Assert.Equal("ConfigureGeneral 1 -29 1 0 0 0", Ui.Log().Last(Function(l) l.StartsWith("ConfigureGeneral")))
@@ -71,7 +76,7 @@ Public Class CalibrationTests
         Dim name As String = Path.GetTempFileName()
         ' 128 KiB of firmware, encrypted as LOADBITSTREAMFROMFILE decrypts it: two flash blocks
         Dim firmware As Byte() = Enumerable.Range(0, 32768).SelectMany(Function(i) BitConverter.GetBytes(CUInt((i * 2654435761L) And &HFFFFFFFFL))).ToArray()
-        Dim key(14) As Byte
+        Dim key(15) As Byte
         Text.Encoding.UTF8.GetBytes("abcdertyhgfd13").CopyTo(key, 0)
         Dim iv As Byte() = {&H2, &H17, &H23, &H53, &H7, &H23, &H1C, &H22, &H5E, &H19, &H2D, &H2, &H49, &H1A, &H1B, &H4E}
         Using encrypted As New CryptoStream(File.Create(name & ".bin"), New RijndaelManaged().CreateEncryptor(key, iv), CryptoStreamMode.Write)
@@ -86,11 +91,21 @@ Public Class CalibrationTests
                 upgrade.TextBox1.Text = name & ".missing"
                 upgrade.Button1.PerformClick()
                 upgrade.TextBox1.Text = name & ".txt"
+                ' a unit that stays out of the bootloader
+                Environment.SetEnvironmentVariable("UDDE_STUCK", "reboot")
                 upgrade.Button1.PerformClick()
-                Assert.Equal({"Invalid programming file.", "Invalid signature"}, Ui.Messages)
+                Environment.SetEnvironmentVariable("UDDE_STUCK", Nothing)
+                upgrade.Button1.PerformClick()
+                Assert.Equal({"Invalid programming file.", "NOT in bootloader mode!", "Invalid signature"}, Ui.Messages)
                 Ui.FileName = name & ".bin"
                 upgrade.Button3.PerformClick()
                 Assert.Equal(name & ".bin", upgrade.TextBox1.Text)
+                ' one whose flash stays busy
+                Environment.SetEnvironmentVariable("UDDE_STUCK", "flash")
+                upgrade.Button1.PerformClick()
+                Environment.SetEnvironmentVariable("UDDE_STUCK", Nothing)
+                Assert.StartsWith("Critical programming error", Ui.Messages(3))
+                Assert.DoesNotContain(Ui.Log(), Function(l) l.StartsWith("Restart"))
                 Assert.IsType(Of NotSupportedException)(Record.Exception(Sub() upgrade.Button1.PerformClick()))
                 Assert.Equal("Firmware updated. Reload the application", Ui.Messages.Last())
                 Dim pages = Ui.Log().Where(Function(l) l.StartsWith("Program ")).ToArray()

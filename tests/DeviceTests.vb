@@ -9,6 +9,15 @@ Public Class DeviceTests
                 Dim f = mireRo.My.MyProject.Forms.Form1
                 f.Show()
                 Assert.Equal({"DT4800 (A100)", "DT4800 (C300)"}, f.ComboBox1.Items.Cast(Of String)())
+                ' the update server is not here: the page it would send, over its request's failure
+                Dim page = GetType(Form1).GetField("page", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static)
+                For wait = 1 To 50
+                    page.SetValue(Nothing, "0.9.0")
+                    Ui.Pump(0.1)
+                    If f.update_l.Visible Then Exit For
+                Next
+                Assert.True(f.update_l.Visible)
+                Assert.Equal("The software on this computer (" & Application.ProductVersion & ") is outdated. ", f.update_l.Text)
             End Sub)
     End Sub
 

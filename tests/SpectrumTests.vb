@@ -104,7 +104,10 @@ Public Class SpectrumTests
                 selector.nome.Text = "Cs 137"
                 selector.DGW1.ClearSelection()
                 selector.DGW1.Rows(0).Selected = True
+                ' the resolution reaches the rows there are, and the rows added after it
+                selector.eres.Value = 300
                 selector.Button1.PerformClick()
+                selector.eres.Value = 500
                 ' the first click here clears the gamma grid, whose handler clears this one: a second click selects
                 For Each click In {1, 2}
                     selector.DGW2.ClearSelection()
@@ -113,7 +116,6 @@ Public Class SpectrumTests
                 selector.Activity.Value = 50
                 selector.Button1.PerformClick()
                 Assert.Equal({"Cs 137 (G)", "Cs 137 (X)"}, selector.DGW3.Rows.Cast(Of DataGridViewRow)().Select(Function(r) r.Cells("Source").Value))
-                selector.eres.Value = 500
                 selector.emaxeq.Value = 1638.3D
                 selector.Button4.PerformClick()
                 Assert.StartsWith("Your Energy calibration data will be overwritten", Ui.Messages.Single())
@@ -125,6 +127,11 @@ Public Class SpectrumTests
                 w.Button1.PerformClick()
                 editor.Send.PerformClick()
                 Assert.Contains("6617:65535", Spectrum().Split(" "c))
+                ' a line beyond the range: the limits found for it become the calibration
+                selector.emaxeq.Value = 500
+                selector.Button4.PerformClick()
+                Assert.StartsWith("One or more selected peak(s)", Ui.Messages(2))
+                Assert.Equal(CDbl(selector.emaxeq.Value), GetValueInKev(16383), 6)
             End Sub)
     End Sub
 End Class

@@ -21,6 +21,7 @@ Public Module Ui
         LogFile = Path.GetTempFileName()
         Environment.SetEnvironmentVariable("UDDE_LOG", LogFile)
         Environment.SetEnvironmentVariable("UDDE_DEVICES", devices)
+        Environment.SetEnvironmentVariable("UDDE_STUCK", Nothing)
         Dim t As New Thread(
             Sub()
                 Dim closer As New Windows.Forms.Timer With {.Interval = 50}
