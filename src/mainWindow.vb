@@ -1,3 +1,4 @@
+Imports Gigasoft.ProEssentials.Enums
 Imports System.IO
 
 Partial Public Class mainWindow

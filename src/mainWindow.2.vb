@@ -1,6 +1,0 @@
-Imports Gigasoft.ProEssentials.Enums
-
-Partial Public Class mainWindow
-    Inherits System.Windows.Forms.Form
-
-End Class
