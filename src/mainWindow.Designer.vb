@@ -110,7 +110,7 @@ Partial Public Class mainWindow
         Me.Button2 = New System.Windows.Forms.Button()
         Me.Panel3 = New System.Windows.Forms.Panel()
         Me.Label5 = New System.Windows.Forms.Label()
-        Me.Ashape_rise_back = New KnobControl.KnobControl()
+        Me.Ashape_rise_knob = New KnobControl.KnobControl()
         Me.Label6 = New System.Windows.Forms.Label()
         Me.Ashape_rise_val = New System.Windows.Forms.NumericUpDown()
         Me.Ashape_tau_knob = New KnobControl.KnobControl()
@@ -649,7 +649,7 @@ Partial Public Class mainWindow
         '
         Me.Panel3.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.Panel3.Controls.Add(Me.Label5)
-        Me.Panel3.Controls.Add(Me.Ashape_rise_back)
+        Me.Panel3.Controls.Add(Me.Ashape_rise_knob)
         Me.Panel3.Controls.Add(Me.Label6)
         Me.Panel3.Controls.Add(Me.Ashape_rise_val)
         Me.Panel3.Controls.Add(Me.Ashape_tau_knob)
@@ -669,13 +669,13 @@ Partial Public Class mainWindow
         Me.Label5.TabIndex = 0
         Me.Label5.Text = "Shape"
         '
-        'Ashape_rise_back
+        'Ashape_rise_knob
         '
-        Me.Ashape_rise_back.Location = New System.Drawing.Point(8, 26)
-        Me.Ashape_rise_back.Maximum = 13
-        Me.Ashape_rise_back.Name = "Ashape_rise_back"
-        Me.Ashape_rise_back.Size = New System.Drawing.Size(64, 64)
-        Me.Ashape_rise_back.TabIndex = 1
+        Me.Ashape_rise_knob.Location = New System.Drawing.Point(8, 26)
+        Me.Ashape_rise_knob.Maximum = 13
+        Me.Ashape_rise_knob.Name = "Ashape_rise_knob"
+        Me.Ashape_rise_knob.Size = New System.Drawing.Size(64, 64)
+        Me.Ashape_rise_knob.TabIndex = 1
         '
         'Label6
         '
@@ -1128,7 +1128,7 @@ Partial Public Class mainWindow
     Friend WithEvents Label5 As System.Windows.Forms.Label
     Friend WithEvents Label7 As System.Windows.Forms.Label
     Friend WithEvents Label6 As System.Windows.Forms.Label
-    Friend WithEvents Ashape_rise_back As KnobControl.KnobControl
+    Friend WithEvents Ashape_rise_knob As KnobControl.KnobControl
     Friend WithEvents Ashape_tau_val As System.Windows.Forms.NumericUpDown
     Friend WithEvents Ashape_tau_knob As KnobControl.KnobControl
     Friend WithEvents Ashape_rise_val As System.Windows.Forms.NumericUpDown

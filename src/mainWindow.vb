@@ -252,7 +252,7 @@ Partial Public Class mainWindow
         inibKnob = True
         For i = 0 To 13
             If valori_trise(i) >= Ashape_rise_val.Value Then
-                Ashape_rise_back.Value = i
+                Ashape_rise_knob.Value = i
                 Exit For
             End If
         Next
@@ -277,12 +277,12 @@ Partial Public Class mainWindow
         If Not inibKnob Then Aamp_val.Value = (Aamp_knob.Value / 32 * 16000)
     End Sub
 
-    Private Sub Ashape_rise_back_Load(sender As System.Object, e As System.EventArgs) Handles Ashape_rise_back.Load
+    Private Sub Ashape_rise_knob_Load(sender As System.Object, e As System.EventArgs) Handles Ashape_rise_knob.Load
 
     End Sub
 
-    Private Sub Ashape_rise_back_ValueChanged(ValueChangedEventHandler As Object) Handles Ashape_rise_back.ValueChanged
-        If Not inibKnob Then Ashape_rise_val.Value = valori_trise(Ashape_rise_back.Value)
+    Private Sub Ashape_rise_knob_ValueChanged(ValueChangedEventHandler As Object) Handles Ashape_rise_knob.ValueChanged
+        If Not inibKnob Then Ashape_rise_val.Value = valori_trise(Ashape_rise_knob.Value)
     End Sub
 
     Private Sub Ashape_tau_knob_Load(sender As System.Object, e As System.EventArgs) Handles Ashape_tau_knob.Load
@@ -315,7 +315,7 @@ Partial Public Class mainWindow
 
     End Sub
 
-    Private Sub NumericUpDown1_ValueChanged(sender As System.Object, e As System.EventArgs) Handles Anoise2_val.ValueChanged
+    Private Sub Anoise2_val_ValueChanged(sender As System.Object, e As System.EventArgs) Handles Anoise2_val.ValueChanged
         inibKnob = True
         For i = 0 To 16
             If valori_noise(i) >= Anoise2_val.Value Then
@@ -481,7 +481,7 @@ Partial Public Class mainWindow
         FORMUpdateMain()
     End Sub
 
-    Private Sub CheckBox1_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles TrigOut.CheckedChanged
+    Private Sub TrigOut_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles TrigOut.CheckedChanged
         FORMUpdateMain()
     End Sub
 

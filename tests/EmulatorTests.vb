@@ -72,7 +72,7 @@ Public Class EmulatorTests
                 w.Ashape_rise_val.Value = 2
                 w.Ashape_tau_val.Value = 5
                 Assert.True(Sent("ConfigureDRC 100 500 0 0"))
-                Assert.Equal(10, w.Ashape_rise_back.Value)
+                Assert.Equal(10, w.Ashape_rise_knob.Value)
                 w.Ashape_tau_knob.Value = 31
                 Assert.True(Sent("ConfigureDRC 100 100000 0 0"))
             End Sub)
