@@ -1,6 +1,6 @@
 Public Class RADION_DecaySelector
 
-    Private Sub Form2_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub RADION_DecaySelector_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         DGW3.Rows.Clear()
         DGW3.Columns.Clear()
         DGW3.Columns.Add("Source", "Source")

@@ -10,24 +10,24 @@ Public Class RADION_PEEKISOTOPE
         URLc = e.Url.Fragment
         'Detect Click from Isotope Search
         If URLc.StartsWith("#!i") Then
-            Dim xxx As String()
-            ' Fragment "#!i26/56/" gives Z "26", A "56" and an empty c; fewer than three parts
+            Dim parts As String()
+            ' Fragment "#!i56/26/" gives A "56", Z "26" and an empty c; fewer than three parts
             ' throws here.
-            xxx = URLc.Substring(3).Split("/")
+            parts = URLc.Substring(3).Split("/")
             Dim Z As String
             Dim A As String
             Dim c As String
-            Z = xxx(0)
-            A = xxx(1)
-            c = xxx(2)
+            A = parts(0)
+            Z = parts(1)
+            c = parts(2)
             ' c stays a String, so it ends up holding the text "True" or "False".
             If c = "" Then
                 c = False
             Else
                 c = True
             End If
-            radion_composer.GetElementAZ(Z, A, c)
-            RADION_DecaySelector.nome.Text = nome.Text & " " & Z
+            radion_composer.GetElementAZ(A, Z, c)
+            RADION_DecaySelector.nome.Text = nome.Text & " " & A
             RADION_DecaySelector.Focus()
         End If
     End Sub

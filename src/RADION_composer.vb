@@ -187,12 +187,12 @@ Public Class radion_composer
         End Try
     End Sub
 
-    Public Sub GetElementAZ(ByVal A As String, ByVal Z As String, ByVal metastabe As Boolean)
+    Public Sub GetElementAZ(ByVal A As String, ByVal Z As String, ByVal metastable As Boolean)
 
         Dim tableName As String = "parents"
         Dim query As String
 
-        If metastabe = False Then
+        If metastable = False Then
             ' El=0 selects the ground state and NOT El=0 selects a metastable one. Rows with a
             ' null El match neither query.
             query = "SELECT * FROM " + tableName + " WHERE Z=? AND A=? AND El=0"
