@@ -189,9 +189,9 @@ Public Class firmupgrade
     End Sub
     Private Function WaitFree(ByVal FLASHCONTROLLERBA As UInt32)
         Dim STATUS As UInt32
-        Dim finish As DateTime = DateTime.Now
+        Dim started As DateTime = DateTime.Now
         Do
-            Dim durata As TimeSpan = DateTime.Now - finish
+            Dim durata As TimeSpan = DateTime.Now - started
             If durata.Seconds > 10 Then
                 Return -1
             End If
