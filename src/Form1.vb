@@ -93,9 +93,7 @@ Public Class Form1
                 devices(nD).SN = ByteArrayToString(tempitem.SN)
                 devices(nD).DESC = dev
 
-                Dim st6 As String
-                st6 = devices(nD).DESC & " (" & devices(nD).SN & ")"
-                ComboBox1.Items.Add(st6)
+                ComboBox1.Items.Add(devices(nD).DESC & " (" & devices(nD).SN & ")")
 
                 nD = nD + 1
             End If

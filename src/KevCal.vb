@@ -42,7 +42,7 @@ Public Class KevCal
         If (Double.TryParse(System.Text.RegularExpressions.Regex.Replace(volt1.Text, "[^0-9^.]", ""), newvolt)) Then
             Try
                 ' An out-of-range result makes the Value setter throw; lsb1 then keeps its value.
-                lsb1.Value = VoltageToChannels(CDbl(newvolt) / 2, CurrentHANDLE, 0)
+                lsb1.Value = VoltageToChannels(newvolt / 2, CurrentHANDLE, 0)
             Catch ex As Exception
 
             End Try
@@ -60,7 +60,7 @@ Public Class KevCal
         Dim newvolt As Double
         If (Double.TryParse(System.Text.RegularExpressions.Regex.Replace(volt2.Text, "[^0-9^.]", ""), newvolt)) Then
             Try
-                lsb2.Value = VoltageToChannels(CDbl(newvolt) / 2, CurrentHANDLE, 0)
+                lsb2.Value = VoltageToChannels(newvolt / 2, CurrentHANDLE, 0)
             Catch ex As Exception
 
             End Try

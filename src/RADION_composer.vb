@@ -20,7 +20,6 @@ Public Class radion_composer
             adapter.Fill(ds, tableName)
             cnt.Close()
             Dim table As DataTable = ds.Tables(tableName)
-            Dim items(2) As String
             For Each row As DataRow In table.Rows
             Next
         Catch ex As Exception
@@ -46,7 +45,6 @@ Public Class radion_composer
             cnt.Close()
 
             Dim table As DataTable = ds.Tables(tableName)
-            Dim items(2) As String
             For Each row As DataRow In table.Rows
                 Dim id As String = ""
                 If Not IsDBNull(row("El")) Then
@@ -96,8 +94,7 @@ Public Class radion_composer
 
         Try
             cnt.Open()
-            Dim r As String = "<[^>]*>"
-            Dim re As Regex = New Regex(r)
+            Dim re As Regex = New Regex("<[^>]*>")
             Dim cmd As OleDbCommand = New OleDbCommand(query, cnt)
             cmd.Parameters.AddWithValue("?", gammaid)
             Dim adapter As OleDbDataAdapter = New OleDbDataAdapter(cmd)
@@ -105,7 +102,6 @@ Public Class radion_composer
             cnt.Close()
 
             Dim table As DataTable = ds.Tables(tableName)
-            Dim items(2) As String
             For Each row As DataRow In table.Rows
                 ' HTML tags in the intensity text are replaced by spaces and "&nbsp;" by a space,
                 ' so "<b>35.9</b>" shows as " 35.9 ".
@@ -137,7 +133,6 @@ Public Class radion_composer
             cnt.Close()
 
             Dim table As DataTable = ds.Tables(tableName)
-            Dim items(2) As String
             For Each row As DataRow In table.Rows
                 Return row("Energy")
             Next
@@ -165,8 +160,7 @@ Public Class radion_composer
         Dim cnt As OleDbConnection = New OleDbConnection(MDBConnString_)
 
         Try
-            Dim r As String = "<[^>]*>"
-            Dim re As Regex = New Regex(r)
+            Dim re As Regex = New Regex("<[^>]*>")
             cnt.Open()
             Dim cmd As OleDbCommand = New OleDbCommand(query, cnt)
             cmd.Parameters.AddWithValue("?", xid)
@@ -175,7 +169,6 @@ Public Class radion_composer
             cnt.Close()
 
             Dim table As DataTable = ds.Tables(tableName)
-            Dim items(2) As String
             For Each row As DataRow In table.Rows
                 ' Each X-ray line opens its own connection through GetXRaysEnergy. An XCode with
                 ' no entry in XRays leaves the energy cell empty.
@@ -214,7 +207,6 @@ Public Class radion_composer
             cnt.Close()
 
             Dim table As DataTable = ds.Tables(tableName)
-            Dim items(2) As String
             mireRo.RADION_DecaySelector.Show()
             ' GetGammaRays and GetXRays clear both grids on every call. If several parent rows
             ' match, only the last iZA's lines remain.

@@ -195,7 +195,7 @@ Public Class firmupgrade
             If durata.Seconds > 10 Then
                 Return -1
             End If
-            Call NI_DHA_WriteReg(2, CLng(FLASHCONTROLLERBA), CurrentHANDLE, 0) 'READ status register
+            Call NI_DHA_WriteReg(2, FLASHCONTROLLERBA, CurrentHANDLE, 0) 'READ status register
             Call NI_DHA_ReadReg(STATUS, &H0, CurrentHANDLE, 0) 'READ status register
         Loop While (STATUS >> 8) <> 0
         Return 0
@@ -231,7 +231,6 @@ Public Class firmupgrade
 
             Using br As BinaryReader = New BinaryReader(etpmp)
                 'br.BaseStream.Length  STREAM LENGTH: numero in BYTE nel file binario. 
-                Dim STREAMLENGTH As Int32 = CInt(br.BaseStream.Length)
                 ReDim BITSTREAM(CInt(br.BaseStream.Length))
                 br.BaseStream.Seek(offset, SeekOrigin.Begin)
                 BITSTREAM_length = 0

@@ -104,7 +104,7 @@ Partial Public Class mainWindow
 
         offsetVind.Text = Math.Round(ChannelsToVoltage(CHDOFFSET.Value, CurrentHANDLE, 0), 4) & " V"
         ' The other volts shown were worked out with the defaults: they follow the words read too.
-        Volt1.Text = Math.Round(ChannelsToVoltage(CInt(CDbl(Aamp_val.Value) * 2), CurrentHANDLE, 0), 4) & " V"
+        Volt1.Text = Math.Round(ChannelsToVoltage(CInt(Aamp_val.Value * 2), CurrentHANDLE, 0), 4) & " V"
         anoise_valv.Text = Math.Round(ChannelsToVoltage(CInt(Anoise_val.Value), CurrentHANDLE, 0), 4) & " V"
         anoise2_valv.Text = Math.Round(ChannelsToVoltage(CInt(Anoise2_val.Value), CurrentHANDLE, 0), 4) & " V"
 
@@ -172,7 +172,7 @@ Partial Public Class mainWindow
 
         ' The device works in twice the amplitude units; the same factor 2 is used in
         ' FORMSetupEnergyProperties and divided out again in Volt1_Validated.
-        Volt1.Text = Math.Round(ChannelsToVoltage(CInt(CDbl(Aamp_val.Value) * 2), CurrentHANDLE, 0), 4) & " V"
+        Volt1.Text = Math.Round(ChannelsToVoltage(CInt(Aamp_val.Value * 2), CurrentHANDLE, 0), 4) & " V"
 
         Rekev()
 
@@ -501,12 +501,8 @@ Partial Public Class mainWindow
     End Sub
 
     Private Sub ASelSpect_Click(sender As System.Object, e As System.EventArgs) Handles ASelSpect.Click
-        Dim filteredf As String
-
-        filteredf = "Comma Separated Values (*.csv)|*.csv|" & "Renvolor digitizer files (*.dat)|*.dat|" & "Spectrum files (*.spectrum)|*.spectrum|" & _
+        OpenFileDialog1.Filter = "Comma Separated Values (*.csv)|*.csv|" & "Renvolor digitizer files (*.dat)|*.dat|" & "Spectrum files (*.spectrum)|*.spectrum|" & _
                     "ANSI4242 (*.xml)|*.xml"
-
-        OpenFileDialog1.Filter = filteredf
         If OpenFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
             perforLoadSpectrum(OpenFileDialog1.FileName, False, False, 1, 0, False, False, 0)
             FORMSetupEnergyProperties()
